@@ -231,7 +231,7 @@ Public Class Form1
         PrintLine(1, "第二題結果：")
 
         a = 1
-        Do
+        Do While a <= x
             i = 1
             Do
                 Print(1, i)
@@ -239,7 +239,7 @@ Public Class Form1
             Loop While i <= a
             PrintLine(1, "")
             a = a + 1
-        Loop While a <= x
+        Loop
         FileClose(1)
         '---------------第二站結束-----------------
         FileOpen(1, "d:\940303.sm", OpenMode.Input)
@@ -314,13 +314,13 @@ Public Class Form1
         FileOpen(1, "d:\a1.txt", OpenMode.Append)
         n = 0
         a = 2
-        Do
+        Do While a <= x - 1
             If x Mod a = 0 Then
                 n = 1
                 Exit Do
             End If
             a = a + 1
-        Loop While a <= x - 1
+        Loop
         If n = 0 Then
             PrintLine(1, "第三題結果：" & x & " is a prime number")
         Else
