@@ -250,14 +250,14 @@ Public Class Form1
         FileOpen(1, "d:\a1.txt", OpenMode.Append)
         n = 0
         ' Any divisor from 2 to x-1 marks x as not prime. For x=2 the range is empty, so 2 is
-        ' reported as prime.
+        ' reported as prime. A number below 2 is never prime.
         For a = 2 To x - 1
             If x Mod a = 0 Then
                 n = 1
                 Exit For
             End If
         Next
-        If n = 0 Then
+        If n = 0 And x > 1 Then
             PrintLine(1, "第三題結果：" & x & " is a prime number")
         Else
             PrintLine(1, "第三題結果：" & x & " is not a prime number")
@@ -277,7 +277,7 @@ Public Class Form1
                 Exit For
             End If
         Next
-        If n = 0 Then
+        If n = 0 And x > 1 Then
             PrintLine(1, "第三題結果：" & x & " is a prime number")
         Else
             PrintLine(1, "第三題結果：" & x & " is not a prime number")
@@ -299,7 +299,7 @@ Public Class Form1
             End If
             a = a + 1
         End While
-        If n = 0 Then
+        If n = 0 And x > 1 Then
             PrintLine(1, "第三題結果：" & x & " is a prime number")
         Else
             PrintLine(1, "第三題結果：" & x & " is not a prime number")
@@ -321,7 +321,7 @@ Public Class Form1
             End If
             a = a + 1
         Loop
-        If n = 0 Then
+        If n = 0 And x > 1 Then
             PrintLine(1, "第三題結果：" & x & " is a prime number")
         Else
             PrintLine(1, "第三題結果：" & x & " is not a prime number")
