@@ -172,7 +172,6 @@ Public Class Form1
         '第二題開始
         FileOpen(1, "d:\940302.sm", OpenMode.Input)
         Input(1, x)
-        n = x
         FileClose(1)
 
         FileOpen(1, "d:\a1.txt", OpenMode.Append)
@@ -190,7 +189,6 @@ Public Class Form1
 
         FileOpen(1, "d:\940302.t01", OpenMode.Input)
         Input(1, x)
-        n = x
         FileClose(1)
 
         FileOpen(1, "d:\a1.txt", OpenMode.Append)
@@ -205,7 +203,6 @@ Public Class Form1
 
         FileOpen(1, "d:\940302.t02", OpenMode.Input)
         Input(1, x)
-        n = x
         FileClose(1)
 
         FileOpen(1, "d:\a1.txt", OpenMode.Append)
@@ -224,7 +221,6 @@ Public Class Form1
 
         FileOpen(1, "d:\940302.t03", OpenMode.Input)
         Input(1, x)
-        n = x
         FileClose(1)
 
         FileOpen(1, "d:\a1.txt", OpenMode.Append)
@@ -244,7 +240,6 @@ Public Class Form1
         '---------------第二站結束-----------------
         FileOpen(1, "d:\940303.sm", OpenMode.Input)
         Input(1, x)
-        n = x
         FileClose(1)
 
         FileOpen(1, "d:\a1.txt", OpenMode.Append)
@@ -266,7 +261,6 @@ Public Class Form1
         '----------------------------------------------------------------------------------------------------
         FileOpen(1, "d:\940303.t01", OpenMode.Input)
         Input(1, x)
-        n = x
         FileClose(1)
 
         FileOpen(1, "d:\a1.txt", OpenMode.Append)
@@ -286,7 +280,6 @@ Public Class Form1
 
         FileOpen(1, "d:\940303.t02", OpenMode.Input)
         Input(1, x)
-        n = x
         FileClose(1)
 
         FileOpen(1, "d:\a1.txt", OpenMode.Append)
@@ -308,7 +301,6 @@ Public Class Form1
 
         FileOpen(1, "d:\940303.t03", OpenMode.Input)
         Input(1, x)
-        n = x
         FileClose(1)
 
         FileOpen(1, "d:\a1.txt", OpenMode.Append)
