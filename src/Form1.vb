@@ -322,27 +322,27 @@ Public Class Form1
         '-----------第三站比較合理的寫法 不能在for寫太多東西 會一直執行 拉出來怕錯過 但最好 不能太多if 要做事情 要寫在for內-----------
 
         Dim k As Double
-        ' Indices 1 to 3 are used; score(0) stays unused.
-        Dim score(3) As Integer
-        Dim level, w, minbmi As Integer
+        ' Indices 1 to 3 are used; bmi(0) stays unused.
+        Dim bmi(3) As Integer
+        Dim height, w, minbmi As Integer
         FileOpen(1, "d:\940304.sm", OpenMode.Input)
         ' The file holds three pairs in order: height in centimetres, then weight.
         For a = 1 To 3
-            Input(1, level)
+            Input(1, height)
             Input(1, w)
             ' Centimetres are divided by 100 to get metres. The BMI is weight divided by metres
             ' squared.
-            k = level / 100 'bmi要用m算出來的基本數值 m^2
+            k = height / 100 'bmi要用m算出來的基本數值 m^2
             ' Assigning the Double to an Integer rounds it. For 170 and 60, k²=2.89 and
             ' 60/2.89≈20.76, which is stored as 21. A height of 0 gives an infinite or NaN
             ' quotient, and the conversion then throws.
-            score(a) = w / (k * k)
+            bmi(a) = w / (k * k)
         Next
         FileClose(1)
         ' Seeding with person 1 lets the loop start at 2.
-        minbmi = score(1)
+        minbmi = bmi(1)
         For a = 2 To 3
-            If minbmi > score(a) Then minbmi = score(a)
+            If minbmi > bmi(a) Then minbmi = bmi(a)
         Next
         FileOpen(1, "d:\a1.txt", OpenMode.Append)
         ' The 20 to 25 range is inclusive and is tested on the rounded whole number.
@@ -355,15 +355,15 @@ Public Class Form1
 
         FileOpen(1, "d:\940304.t01", OpenMode.Input)
         For a = 1 To 3
-            Input(1, level)
+            Input(1, height)
             Input(1, w)
-            k = level / 100 'bmi要用m算出來的基本數值 m^2
-            score(a) = w / (k * k)
+            k = height / 100 'bmi要用m算出來的基本數值 m^2
+            bmi(a) = w / (k * k)
         Next
         FileClose(1)
-        minbmi = score(1)
+        minbmi = bmi(1)
         For a = 2 To 3
-            If minbmi > score(a) Then minbmi = score(a)
+            If minbmi > bmi(a) Then minbmi = bmi(a)
         Next
         FileOpen(1, "d:\a1.txt", OpenMode.Append)
         If 20 <= minbmi And minbmi <= 25 Then '判斷
@@ -377,17 +377,17 @@ Public Class Form1
         FileOpen(1, "d:\940304.t02", OpenMode.Input)
         a = 1
         While a <= 3
-            Input(1, level)
+            Input(1, height)
             Input(1, w)
-            k = level / 100 'bmi要用m算出來的基本數值 m^2
-            score(a) = w / (k * k)
+            k = height / 100 'bmi要用m算出來的基本數值 m^2
+            bmi(a) = w / (k * k)
             a = a + 1
         End While
         FileClose(1)
-        minbmi = score(1)
+        minbmi = bmi(1)
         a = 2
         While a <= 3
-            If minbmi > score(a) Then minbmi = score(a)
+            If minbmi > bmi(a) Then minbmi = bmi(a)
             a = a + 1
         End While
         FileOpen(1, "d:\a1.txt", OpenMode.Append)
@@ -401,17 +401,17 @@ Public Class Form1
         FileOpen(1, "d:\940304.t03", OpenMode.Input)
         a = 1
         Do
-            Input(1, level)
+            Input(1, height)
             Input(1, w)
-            k = level / 100 'bmi要用m算出來的基本數值 m^2
-            score(a) = w / (k * k)
+            k = height / 100 'bmi要用m算出來的基本數值 m^2
+            bmi(a) = w / (k * k)
             a = a + 1
         Loop While a <= 3
         FileClose(1)
-        minbmi = score(1)
+        minbmi = bmi(1)
         a = 2
         Do
-            If minbmi > score(a) Then minbmi = score(a)
+            If minbmi > bmi(a) Then minbmi = bmi(a)
             a = a + 1
         Loop While a <= 3
         FileOpen(1, "d:\a1.txt", OpenMode.Append)
